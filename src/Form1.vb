@@ -4,6 +4,10 @@ Public Class Form1
 
     Dim video1 As Video
 
+    <System.STAThread()> Public Shared Sub Main()
+        Application.Run(New Form1())
+    End Sub
+
     Public Sub New()
         MyBase.New()
 
