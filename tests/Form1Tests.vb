@@ -38,7 +38,7 @@ Public Class Form1Tests
     End Sub
 
     ' Presses Apri with file typed into the dialog, then Open (or Cancel) there and OK in any message box.
-    ' Returns the messages shown.
+    ' Returns the messages shown (Mono's message box holds its text in msgbox_text).
     Private Shared Function Apri(ByVal form As Form1, ByVal file As String, Optional ByVal cancel As Boolean = False) As List(Of String)
         Dim messages As New List(Of String)
         form.CD.FileName = file
