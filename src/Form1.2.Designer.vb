@@ -1,3 +1,5 @@
+Namespace Older
+
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -12,10 +14,15 @@ Partial Class Form1
     End Sub
 
     'Richiesto da Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTA: La procedura che segue è richiesta da Windows Form Designer
     'Può essere modificata utilizzando Windows Form Designer.  
     'Non modificarla nell'editor del codice.
+    Friend WithEvents BStop As System.Windows.Forms.Button
+    Friend WithEvents BApri As System.Windows.Forms.Button
+    Friend WithEvents CD As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.BStop = New System.Windows.Forms.Button
         Me.BApri = New System.Windows.Forms.Button
@@ -65,3 +72,5 @@ Partial Class Form1
     End Sub
 
 End Class
+
+End Namespace

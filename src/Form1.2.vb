@@ -1,3 +1,6 @@
+' Older version of Form1 (400x300 layout); kept beside the current one, which Sub Main in Form1.vb starts.
+Namespace Older
+
 Public Class Form1
 
     'Dichiarazione oggetto video
@@ -45,3 +48,5 @@ Public Class Form1
         End If
     End Sub
 End Class
+
+End Namespace
