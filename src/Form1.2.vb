@@ -29,7 +29,9 @@ Public Class Form1
             CD.ShowDialog()
             'Controllo se il file è corretto o è stato premuto annulla
             If Not (CD.FileName = "") Then
+                Dim previous As Microsoft.DirectX.AudioVideoPlayback.Video = video1
                 video1 = New Microsoft.DirectX.AudioVideoPlayback.Video(CD.FileName)
+                If Not (previous Is Nothing) Then previous.Dispose()
                 ' Renders the video inside the picture box instead of a separate window.
                 video1.Owner = PictureBox1
                 video1.Play()

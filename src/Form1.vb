@@ -25,7 +25,9 @@ Public Class Form1
             If Not video1 Is Nothing Then video1.Stop()
 
             If CD.ShowDialog() = DialogResult.OK AndAlso CD.FileName <> "" Then
+                Dim previous As Video = video1
                 video1 = New Video(CD.FileName)
+                If Not previous Is Nothing Then previous.Dispose()
                 video1.Owner = PictureBox1
                 video1.Play()
                 ' Playback is pinned to the fixed 600x450 area; the video takes the box's size.

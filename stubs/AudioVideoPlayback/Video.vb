@@ -1,7 +1,8 @@
 ' Stand-in for Managed DirectX's AudioVideoPlayback.Video (DirectShow playback, Windows only), so that Form1 runs here.
 ' It takes a file with an AVI, WMV or MPG header and refuses any other; its video window is a plain black child
-' control of Owner that shows the file's name and whether it is playing or stopped. It decodes no frames.
+' control of Owner that shows the file's name and whether it is playing or stopped; Dispose removes it. It decodes no frames.
 Public Class Video
+    Implements IDisposable
 
     Private Shared ReadOnly AsfHeaderGuid As Byte() = {&H30, &H26, &HB2, &H75, &H8E, &H66, &HCF, &H11, &HA6, &HD9, &H0, &HAA, &H0, &H62, &HCE, &H6C}
 
@@ -40,6 +41,10 @@ Public Class Video
 
     Public Sub [Stop]()
         Show("stopped")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        window.Dispose()
     End Sub
 
     Private Sub Show(ByVal state As String)
